@@ -24,6 +24,7 @@ Public Class LayoutHelper
     ''' <summary>
     ''' Finds the control named childName among parent's controls and gives it a width of w and a
     ''' height of h percent of the working area, at x and y percent of it from parent's top left.
+    ''' A TableLayoutPanel parent still puts each child in its own cell, cut to the cell's size.
     ''' </summary>
     Public Sub Set_ChildObject(ByVal parent As Control, ByVal childName As String, ByVal w As Double, ByVal h As Double, ByVal x As Double, ByVal y As Double)
         parent.Controls(childName).Bounds = New Rectangle(Across(x), Down(y), Across(w), Down(h))
