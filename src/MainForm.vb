@@ -98,28 +98,35 @@ Public Class MainForm
         val = Ar + Tr + Gr + Cr
         If i = 0 Then
             MsgBox("Please submit the size of genome.")
+            Exit Sub
         End If
         If i < 0 Then
             MsgBox("This is not the correct value for size of a genome.")
+            Exit Sub
         End If
         If Ar < 0 Then
             MsgBox("Value of A must be greater than 0.")
+            Exit Sub
 
         End If
         If Tr < 0 Then
             MsgBox("Value of T must be greater than 0.")
+            Exit Sub
 
         End If
         If Gr < 0 Then
             MsgBox("Value of G must be greater than 0. ")
+            Exit Sub
 
         End If
         If Cr < 0 Then
             MsgBox("Value of C must be greater than 0.")
+            Exit Sub
 
         End If
-        If val < 100 Or val < 0 Then
+        If val <> 100 Then
             MsgBox("Sum of A,T,G and C should be 100.")
+            Exit Sub
         End If
         Dim a As Integer
         ' Integer assignment rounds the Double result, and halves go to the even number. 75% of
@@ -215,24 +222,35 @@ Public Class MainForm
             If TextBox9.Text <> "" Then pcoutreads = Convert.ToInt32(TextBox9.Text())
             If reads = 0 Then
                 MsgBox("Please give coverage value. ")
+                Exit Sub
             End If
             If reads < 0 Then
                 MsgBox("Value of coverage must be greater than 0.")
+                Exit Sub
             End If
             If amt = 0 Then
                 MsgBox("Please give insert length value. ")
+                Exit Sub
             End If
             If amt < 0 Then
                 MsgBox("Value of insert length must be greater than 0.")
+                Exit Sub
             End If
             If pcoutreads = 0 Then
                 MsgBox("Please give read length value. ")
+                Exit Sub
             End If
             If pcoutreads < 0 Then
                 MsgBox("Value of read length must be greater than 0.")
+                Exit Sub
             End If
             If amt < pcoutreads Then
                 MsgBox("Insert length should be greater than read length.")
+                Exit Sub
+            End If
+            If amt >= i Then
+                MsgBox("Insert length should be less than the size of genome.")
+                Exit Sub
             End If
             ' Expected coverage is reads × read length ÷ genome size, so the read count is i ×
             ' coverage ÷ read length. For example, 1,000,000 × 40 ÷ 100 gives 400,000. The i ×
@@ -244,13 +262,13 @@ Public Class MainForm
                 MsgBox("Please give a output file name for reads.")
             Else
                 ' This replaces any existing reads file, as the genome file does above.
-                Dim obj1 As StreamWriter = New StreamWriter(SaveFileDialog2.FileName)
+                Using obj1 As StreamWriter = New StreamWriter(SaveFileDialog2.FileName)
                 For x As Integer = 1 To outreads
                     Dim total As Integer = i - amt
-                    Dim rndr As New Random()
+                    Static rndr As New Random()
                     ' Next(1, total) returns a start from 1 to i - amt - 1, so start + amt never
                     ' passes the last base. With i = 1000 and amt = 400 the start falls in 1..599.
-                    ' If i - amt is below 1, Next throws ArgumentOutOfRangeException.
+                    ' The check above keeps i - amt at 1 or more, which Next needs.
                     Dim randr As Integer = rndr.Next(1, total)
                     Dim endr As Integer = randr + amt
                     ' endr - randr always equals amt, so every fragment is exactly the insert
@@ -301,6 +319,7 @@ Public Class MainForm
                 Next
                 obj1.Close()
                 obj1.Dispose()
+                End Using
                 MsgBox("Success!!!")
             End If
         End If

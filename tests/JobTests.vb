@@ -149,12 +149,18 @@ Public Class JobTests
         Click(form.SubmitLink)
         Dim genomeFile = Choose(form.SaveFileDialog1, "genome.fa")
         Fill("", "100")
-        Assert.Contains("Please submit the size of genome.", Run())
+        Assert.Equal(New List(Of String) From {"Please submit the size of genome."}, Run())
+        Assert.False(File.Exists(genomeFile))
         Fill("10", "50", "40")
-        Assert.Contains("Sum of A,T,G and C should be 100.", Run())
+        Assert.Equal(New List(Of String) From {"Sum of A,T,G and C should be 100."}, Run())
         form.RadioButton1.PerformClick()
-        Fill("10", "100", "", "", "", "1", "5", "8")
-        Assert.Contains("Insert length should be greater than read length.", Run())
+        Dim readsFile = Choose(form.SaveFileDialog2, "reads.fa")
+        For Each wrong In {({"1", "5", "0"}, "Please give read length value. "), ({"1", "5", "8"}, "Insert length should be greater than read length."),
+                           ({"1", "10", "5"}, "Insert length should be less than the size of genome.")}
+            Fill({"10", "100", "", "", ""}.Concat(wrong.Item1).ToArray())
+            Assert.Equal(New List(Of String) From {"Genome is prepared.", wrong.Item2}, Run())
+            Assert.False(File.Exists(readsFile))
+        Next
         form.RadioButton2.PerformClick()
         File.Delete(genomeFile)
         form.TextBox6.Text = ""
