@@ -73,14 +73,14 @@ Public Class MainForm
 
     ''' <summary>
     ''' This runs the whole job: it reads the genome inputs, builds a base pool sized by the
-    ''' percentages, samples i bases from it, writes the genome, and then optionally cuts reads from
-    ''' that same sequence.
+    ''' percentages, samples genomeSize bases from it, writes the genome, and then optionally cuts
+    ''' reads from that same sequence.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim i As Integer = 0
+        Dim genomeSize As Integer = 0
         Dim Ar As Double
         ' A blank box leaves the size at 0. Non-numeric text throws FormatException.
-        If TextBox16.Text <> "" Then i = Convert.ToInt32(TextBox16.Text())
+        If TextBox16.Text <> "" Then genomeSize = Convert.ToInt32(TextBox16.Text())
         Ar = 0
         ' The percentages are stored as Double but parsed with ToInt32, so only whole numbers are
         ' accepted. Text such as "12.5" or "abc" throws FormatException.
@@ -96,11 +96,11 @@ Public Class MainForm
         If TextBox11.Text <> "" Then Cr = Convert.ToInt32(TextBox11.Text())
         Dim val As Integer
         val = Ar + Tr + Gr + Cr
-        If i = 0 Then
+        If genomeSize = 0 Then
             MsgBox("Please submit the size of genome.")
             Exit Sub
         End If
-        If i < 0 Then
+        If genomeSize < 0 Then
             MsgBox("This is not the correct value for size of a genome.")
             Exit Sub
         End If
@@ -131,14 +131,14 @@ Public Class MainForm
         Dim a As Integer
         ' Integer assignment rounds the Double result, and halves go to the even number. 75% of
         ' 1,000,000 gives 750,000, but 25% of 10 gives 2.5, which becomes 2, so the pool can be a
-        ' few bases short of or over i.
-        a = Ar * i / 100
+        ' few bases short of or over genomeSize.
+        a = Ar * genomeSize / 100
         Dim t As Integer
-        t = Tr * i / 100
+        t = Tr * genomeSize / 100
         Dim g As Integer
-        g = Gr * i / 100
+        g = Gr * genomeSize / 100
         Dim c As Integer
-        c = Cr * i / 100
+        c = Cr * genomeSize / 100
         Dim a1, t1, g1, c1 As Char
         a1 = "A"
         Dim aa As String = ""
@@ -182,14 +182,15 @@ Public Class MainForm
         Dim charArray As String() = Regex.Split(strseq, "")
         Dim strResult As String = ""
         ' Loop through the length of reference genome
-        For x As Integer = 1 To i
+        For x As Integer = 1 To genomeSize
             ' Get a random number'
             Dim rnd As New Random()
             ' The upper bound of Next is exclusive, so j runs from 1 to Length - 2 and lands only
             ' on real bases, never on the empty ends. For "AT", Next(1, 3) yields 1 or 2.
             Dim j As Integer = rnd.Next(1, charArray.Length - 1)
             ' The pause lets the tick count move on before the next Random is built. It also adds
-            ' at least i × 10 ms to every run, so 10,000 bases cost about 100 seconds of sleeping.
+            ' at least genomeSize × 10 ms to every run, so 10,000 bases cost about 100 seconds of
+            ' sleeping.
             Threading.Thread.Sleep(10)
             ' Add a random character to the result string'
             Dim character As Char = CChar(charArray(j))
@@ -214,69 +215,70 @@ Public Class MainForm
         ' Reads are cut from strResult in memory, so they are produced even when no genome file
         ' was written.
         If (RadioButton1.Checked) Then
-            Dim reads As Integer = 0
-            If TextBox7.Text <> "" Then reads = Convert.ToInt32(TextBox7.Text())
-            Dim amt As Integer = 0
-            If TextBox8.Text <> "" Then amt = Convert.ToInt32(TextBox8.Text())
-            Dim pcoutreads As Integer = 0
-            If TextBox9.Text <> "" Then pcoutreads = Convert.ToInt32(TextBox9.Text())
-            If reads = 0 Then
+            Dim coverage As Integer = 0
+            If TextBox7.Text <> "" Then coverage = Convert.ToInt32(TextBox7.Text())
+            Dim insertLength As Integer = 0
+            If TextBox8.Text <> "" Then insertLength = Convert.ToInt32(TextBox8.Text())
+            Dim readLength As Integer = 0
+            If TextBox9.Text <> "" Then readLength = Convert.ToInt32(TextBox9.Text())
+            If coverage = 0 Then
                 MsgBox("Please give coverage value. ")
                 Exit Sub
             End If
-            If reads < 0 Then
+            If coverage < 0 Then
                 MsgBox("Value of coverage must be greater than 0.")
                 Exit Sub
             End If
-            If amt = 0 Then
+            If insertLength = 0 Then
                 MsgBox("Please give insert length value. ")
                 Exit Sub
             End If
-            If amt < 0 Then
+            If insertLength < 0 Then
                 MsgBox("Value of insert length must be greater than 0.")
                 Exit Sub
             End If
-            If pcoutreads = 0 Then
+            If readLength = 0 Then
                 MsgBox("Please give read length value. ")
                 Exit Sub
             End If
-            If pcoutreads < 0 Then
+            If readLength < 0 Then
                 MsgBox("Value of read length must be greater than 0.")
                 Exit Sub
             End If
-            If amt < pcoutreads Then
+            If insertLength < readLength Then
                 MsgBox("Insert length should be greater than read length.")
                 Exit Sub
             End If
-            If amt >= i Then
+            If insertLength >= genomeSize Then
                 MsgBox("Insert length should be less than the size of genome.")
                 Exit Sub
             End If
-            ' Expected coverage is reads × read length ÷ genome size, so the read count is i ×
-            ' coverage ÷ read length. For example, 1,000,000 × 40 ÷ 100 gives 400,000. The i ×
-            ' reads product is Integer arithmetic, and it raises OverflowException once it passes
-            ' Integer.MaxValue, as with 6,000,000 × 400.
-            Dim outreads As Integer = (i * reads / pcoutreads)
+            ' Expected coverage is reads × read length ÷ genome size, so the read count is
+            ' genomeSize × coverage ÷ read length. For example, 1,000,000 × 40 ÷ 100 gives 400,000.
+            ' The genomeSize × coverage product is Integer arithmetic, and it raises OverflowException
+            ' once it passes Integer.MaxValue, as with 6,000,000 × 400.
+            Dim readCount As Integer = (genomeSize * coverage / readLength)
             Dim rev As String = ""
             If TextBox10.Text = "" Then
                 MsgBox("Please give a output file name for reads.")
             Else
                 ' This replaces any existing reads file, as the genome file does above.
                 Using obj1 As StreamWriter = New StreamWriter(SaveFileDialog2.FileName)
-                For x As Integer = 1 To outreads
-                    Dim total As Integer = i - amt
+                For x As Integer = 1 To readCount
+                    Dim total As Integer = genomeSize - insertLength
                     Static rndr As New Random()
-                    ' Next(1, total) returns a start from 1 to i - amt - 1, so start + amt never
-                    ' passes the last base. With i = 1000 and amt = 400 the start falls in 1..599.
-                    ' The check above keeps i - amt at 1 or more, which Next needs.
+                    ' Next(1, total) returns a start from 1 to genomeSize - insertLength - 1, so
+                    ' start + insertLength never passes the last base. With genomeSize = 1000 and
+                    ' insertLength = 400 the start falls in 1..599. The check above keeps
+                    ' genomeSize - insertLength at 1 or more, which Next needs.
                     Dim randr As Integer = rndr.Next(1, total)
-                    Dim endr As Integer = randr + amt
-                    ' endr - randr always equals amt, so every fragment is exactly the insert
-                    ' length.
+                    Dim endr As Integer = randr + insertLength
+                    ' endr - randr always equals insertLength, so every fragment is exactly the
+                    ' insert length.
                     Dim lenr As Integer = endr - randr
                     Dim fin As String = strResult.Substring(randr, lenr)
                     ' The forward read is always the leading read-length bases of the fragment.
-                    Dim readsf = fin.Substring(0, pcoutreads)
+                    Dim readsf = fin.Substring(0, readLength)
 
                     If RadioButton3.Checked = True Then
                         ' Every single-end record uses the same header with no numbering.
@@ -286,7 +288,7 @@ Public Class MainForm
                     If RadioButton4.Checked = True Then
                         ' The second mate comes from the far end of the same fragment. With insert
                         ' 400 and read 36, mate1 is fin(0..35) and this is fin(364..399).
-                        rev = fin.Substring(fin.Length() - pcoutreads, pcoutreads)
+                        rev = fin.Substring(fin.Length() - readLength, readLength)
                         Dim charR As String = ""
                         Dim rev2 As String = ""
                         ' Each base is complemented here and the result is reversed below, which
@@ -309,7 +311,7 @@ Public Class MainForm
                         Dim rev1 As String = StrReverse(rev2)
 
                         ' Each fragment writes its two mates next to each other, so paired-end
-                        ' files hold twice as many records as outreads.
+                        ' files hold twice as many records as readCount.
                         obj1.WriteLine(">mate1")
                         obj1.WriteLine(readsf)
 
