@@ -319,8 +319,6 @@ Public Class MainForm
                         obj1.WriteLine(rev1)
                     End If
                 Next
-                obj1.Close()
-                obj1.Dispose()
                 End Using
                 MsgBox("Success!!!")
             End If
