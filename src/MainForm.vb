@@ -331,7 +331,7 @@ Public Class MainForm
     ''' The opening About text is set here directly instead of through Call_Home, so lblcontact
     ''' keeps its designer text and SubmitPanel stays hidden as the designer sets it.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cp As New LayoutHelper()
         cp.Set_Object(Me, 100, 96, 0, 0)
         cp.Set_ChildObject(Me, "HeaderPanel", 100, 18, 0, 0)
@@ -369,7 +369,7 @@ Public Class MainForm
     End Sub
 
     Private Sub lnklblsmt_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SupplementaryLink.LinkClicked
-        Call_Supplimentary()
+        Call_Supplementary()
     End Sub
 
     Private Sub lnklblhelp_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles HelpLink.LinkClicked
@@ -428,7 +428,7 @@ Public Class MainForm
         wbcontact.Visible = True
         SubmitPanel.Visible = False
     End Sub
-    Private Sub Call_Supplimentary()
+    Private Sub Call_Supplementary()
         lblcontact.Text = "Supplimentary"
         wbcontact.DocumentText = "<html><body bgcolor='' style='color:Black;background-color:#ECE9D8;'><center>  <table cellpadding='0' cellspacing='0' style='text-align:center'><tr><td> <b>Online link of our GenomeABC server:-<br><br> <a href='http://dratevan.example/raghava/genomeabc/'>GenomeABC</a> </b>    </td> </tr></table></center></body></html>"
         wbcontact.Visible = True
@@ -455,7 +455,7 @@ Public Class MainForm
     End Sub
 
     Private Sub lnklblfotsmy_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles FooterSupplementaryLink.LinkClicked
-        Call_Supplimentary()
+        Call_Supplementary()
     End Sub
 
     Private Sub lnklblfothlp_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles FooterHelpLink.LinkClicked
