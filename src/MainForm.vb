@@ -264,9 +264,9 @@ Public Class MainForm
             Else
                 ' This replaces any existing reads file, as the genome file does above.
                 Using obj1 As StreamWriter = New StreamWriter(SaveFileDialog2.FileName)
+                Dim rndr As New Random()
                 For x As Integer = 1 To readCount
                     Dim total As Integer = genomeSize - insertLength
-                    Static rndr As New Random()
                     ' Next(1, total) returns a start from 1 to genomeSize - insertLength - 1, so
                     ' start + insertLength never passes the last base. With genomeSize = 1000 and
                     ' insertLength = 400 the start falls in 1..599. The check above keeps
